@@ -1,0 +1,20 @@
+Imports DevComponents.DotNetBar
+Imports System.Environment
+Imports Microsoft.Win32
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Replace is case-sensitive and removes every match of the program file name. It keeps the
+        ' trailing separator, so a path ending in "\MediaConverterPro.exe" becomes the folder
+        ' ending in "\". A name in a different case leaves the path unchanged.
+        AppDirect = AppDirect.Replace("MediaConverterPro.exe", "")
+    End Sub
+
+    Private Sub ButtonX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
+        ' ShowDialog is combined with OK by bitwise And. OK is 1 and Cancel is 2, so the test is
+        ' nonzero only for OK. Cancel leaves the previous path in TextBox1.
+        Dim Files As New OpenFileDialog : Files.Filter = "All Files|*.*" : If Files.ShowDialog() And System.Windows.Forms.DialogResult.OK Then TextBox1.Text = Files.FileName
+    End Sub
+End Class
