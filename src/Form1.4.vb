@@ -62,7 +62,7 @@ Partial Public Class Form1
                     ButtonX2.Visible = True
                     ' The file is known to exist here because the reader above has it open, so
                     ' reading Length cannot fail for a missing file.
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mov")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mov")
                     ' A zero-byte output only produces this warning. It still counts as finished,
                     ' so the renames and the "Conversion Complete" box below still run.
                     If filesize.Length = 0 Then
@@ -118,7 +118,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mov")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mov")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -154,7 +154,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mov")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mov")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -190,7 +190,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mov")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mov")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -229,7 +229,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -269,7 +269,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -305,7 +305,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -341,7 +341,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -380,7 +380,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -433,7 +433,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -476,7 +476,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -519,7 +519,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp4")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp4")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -563,7 +563,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.WMV")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.wmv")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -601,7 +601,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.WMV")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.wmv")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -637,7 +637,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.WMV")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.wmv")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -673,7 +673,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.WMV")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.wmv")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -711,7 +711,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.3gp")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.3gp")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -749,7 +749,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.3gp")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.3gp")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -785,7 +785,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.3gp")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.3gp")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -821,7 +821,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.3gp")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.3gp")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -860,7 +860,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.avi")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.avi")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -899,7 +899,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.avi")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.avi")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -935,7 +935,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.avi")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.avi")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -971,7 +971,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.avi")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.avi")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -1009,7 +1009,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp3")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp3")
                     ' A zero-byte MP3 gets the same warning as the video formats and is still
                     ' renamed and reported complete.
                     If filesize.Length = 0 Then
@@ -1049,7 +1049,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp3")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp3")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -1085,7 +1085,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp3")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp3")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
@@ -1121,7 +1121,7 @@ Partial Public Class Form1
                     ProgressBar1.Visible = False
                     LabelX3.Visible = False
                     ButtonX2.Visible = True
-                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "converting.mp3")
+                    Dim filesize As FileInfo = My.Computer.FileSystem.GetFileInfo(folderstring & newfilename & "Converting.mp3")
                     If filesize.Length = 0 Then
                         MsgBox("The video did not convert correctly, this can happen when you don't have the correct video codecs. Check the video format of the source video and find the proper codec for that format.")
                     End If
