@@ -5,6 +5,7 @@ Imports Xunit
 
 Public Class Form1Tests
 
+    ''' <summary>The format labels one handler compares ComboBox1.Text with, in the order it tests them.</summary>
     Private Shared Function Labels(ByVal handlerFile As String, <CallerFilePath> Optional ByVal here As String = "") As List(Of String)
         Dim source As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(here), "..", "..", "src", handlerFile))
         Return Regex.Matches(source, "ComboBox1\.Text = ""([^""]+)""").Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList()

@@ -67,6 +67,7 @@ Friend Class Program
         Return texts
     End Function
 
+    ''' <summary>A private field of Mono's Windows Forms, such as a message box's text.</summary>
     Private Shared Function Field(ByVal owner As Object, ByVal name As String) As Object
         Dim type As Type = owner.GetType()
         While type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing
