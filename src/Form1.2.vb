@@ -6,9 +6,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Replace is case-sensitive and removes every match of the program file name. It keeps the
-        ' trailing separator, so a path ending in "\MediaConverterPro.exe" becomes the folder
-        ' ending in "\". A name in a different case leaves the path unchanged.
+        ' AppDirect already holds the program's folder, so this Replace finds the program file name
+        ' only where a folder in the path carries it.
         AppDirect = AppDirect.Replace("MediaConverterPro.exe", "")
     End Sub
 

@@ -304,9 +304,14 @@ Partial Public Class Form1
             Do While My.Computer.FileSystem.FileExists(folder & InputFileName1 & " MOV.mov")
                 MsgBox("The file " & InputFileName1 & " MOV.mov already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
-            ' These steps run only after the wait loop, so the progress display appears once any
-            ' existing output has been cleared. Timer1 starts before the rename and before the
-            ' encoder is launched.
+            ' A name with spaces is renamed to its space-free name below, so that name has to be
+            ' free too; the same wait applies to it.
+            Do While InputFileName1.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder & newfilename2)
+                MsgBox("The file " & newfilename2 & " already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            ' These steps run only after the wait loops, so the progress display appears once any
+            ' existing output or space-free name has been cleared. Timer1 starts before the rename
+            ' and before the encoder is launched.
             Timer1.Start()
             ProgressBar1.Visible = True
             LabelX3.Visible = True
@@ -321,9 +326,8 @@ Partial Public Class Form1
                 ' RenameFile takes a new name rather than a path, so the file stays in its own
                 ' folder under the space-free name. That name matches newfilename1 & extensionone,
                 ' which is what the encoder is told to read. After the rename, TextBox1.Text still
-                ' holds the original path with spaces. If a file with the space-free name already
-                ' exists there, RenameFile throws. The exception then leaves this handler with the
-                ' form already disabled and Timer1 already running.
+                ' holds the original path with spaces. The second wait loop above has made sure no
+                ' file holds the space-free name.
                 My.Computer.FileSystem.RenameFile(TextBox1.Text, newfilename2) 'rename the textbox.text to the new filename created earlier
             End If
 
@@ -351,10 +355,10 @@ Partial Public Class Form1
             VideoProcess100.CreateNoWindow = True
             VideoProcess100.WindowStyle = ProcessWindowStyle.Hidden
             ' Process.Start returns as soon as the encoder is launched. The handler ends while the
-            ' conversion is still running, and no handle to the process is kept here. If
-            ' FFMPEG.EXE cannot be started, Process.Start throws after the form has already been
-            ' disabled.
-            Process.Start(VideoProcess100)
+            ' conversion is still running. The returned process object is disposed at once, which
+            ' releases its handle and leaves the encoder running. If FFMPEG.EXE cannot be started,
+            ' Process.Start throws after the form has already been disabled.
+            Process.Start(VideoProcess100).Dispose()
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) Medium Quality" Then
 
@@ -373,6 +377,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder2 & InputFileName2 & " MOV.mov")
                 MsgBox("The file " & InputFileName2 & " MOV.mov already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName2.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder2 & newfilename5)
+                MsgBox("The file " & newfilename5 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -395,7 +402,7 @@ Partial Public Class Form1
             Dim VideoProcess101 As New ProcessStartInfo(conversiontwo, conversionoptionstwo)
             VideoProcess101.CreateNoWindow = True
             VideoProcess101.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess101)
+            Process.Start(VideoProcess101).Dispose()
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) High Quality" Then
 
@@ -414,6 +421,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder3 & InputFileName3 & " MOV.mov")
                 MsgBox("The file " & InputFileName3 & " MOV.mov already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName3.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder3 & newfilename8)
+                MsgBox("The file " & newfilename8 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -436,7 +446,7 @@ Partial Public Class Form1
             Dim VideoProcess102 As New ProcessStartInfo(conversionthree, conversionoptionsthree)
             VideoProcess102.CreateNoWindow = True
             VideoProcess102.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess102)
+            Process.Start(VideoProcess102).Dispose()
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) Highest Quality" Then
 
@@ -455,6 +465,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder4 & InputFileName4 & " MOV.mov")
                 MsgBox("The file " & InputFileName4 & " MOV.mov already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName4.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder4 & newfilename11)
+                MsgBox("The file " & newfilename11 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -477,7 +490,7 @@ Partial Public Class Form1
             Dim VideoProcess103 As New ProcessStartInfo(conversionfour, conversionoptionsfour)
             VideoProcess103.CreateNoWindow = True
             VideoProcess103.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess103)
+            Process.Start(VideoProcess103).Dispose()
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) Low Quality" Then
 
@@ -498,6 +511,9 @@ Partial Public Class Form1
             ' either device family therefore holds up both.
             Do While My.Computer.FileSystem.FileExists(folder5 & InputFileName5 & " MP4.mp4")
                 MsgBox("The file " & InputFileName5 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName5.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder5 & newfilename14)
+                MsgBox("The file " & newfilename14 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -521,7 +537,7 @@ Partial Public Class Form1
             Dim VideoProcess104 As New ProcessStartInfo(conversionfive, conversionoptionsfive)
             VideoProcess104.CreateNoWindow = True
             VideoProcess104.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess104)
+            Process.Start(VideoProcess104).Dispose()
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) Medium Quality" Then
 
@@ -540,6 +556,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder6 & InputFileName6 & " MP4.mp4")
                 MsgBox("The file " & InputFileName6 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName6.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder6 & newfilename17)
+                MsgBox("The file " & newfilename17 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -561,7 +580,7 @@ Partial Public Class Form1
             Dim VideoProcess105 As New ProcessStartInfo(conversionsix, conversionoptionssix)
             VideoProcess105.CreateNoWindow = True
             VideoProcess105.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess105)
+            Process.Start(VideoProcess105).Dispose()
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) High Quality" Then
 
@@ -580,6 +599,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder7 & InputFileName7 & " MP4.mp4")
                 MsgBox("The file " & InputFileName7 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName7.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder7 & newfilename20)
+                MsgBox("The file " & newfilename20 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -601,7 +623,7 @@ Partial Public Class Form1
             Dim VideoProcess106 As New ProcessStartInfo(conversionseven, conversionoptionsseven)
             VideoProcess106.CreateNoWindow = True
             VideoProcess106.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess106)
+            Process.Start(VideoProcess106).Dispose()
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) Highest Quality" Then
 
@@ -620,6 +642,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder8 & InputFileName8 & " MP4.mp4")
                 MsgBox("The file " & InputFileName8 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName8.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder8 & newfilename23)
+                MsgBox("The file " & newfilename23 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -642,7 +667,7 @@ Partial Public Class Form1
             Dim VideoProcess107 As New ProcessStartInfo(conversioneight, conversionoptionseight)
             VideoProcess107.CreateNoWindow = True
             VideoProcess107.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess107)
+            Process.Start(VideoProcess107).Dispose()
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) Low Quality" Then
 
@@ -661,6 +686,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder9 & InputFileName9 & " MP4.mp4")
                 MsgBox("The file " & InputFileName9 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName9.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder9 & newfilename26)
+                MsgBox("The file " & newfilename26 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -683,7 +711,7 @@ Partial Public Class Form1
             Dim VideoProcess108 As New ProcessStartInfo(conversionnine, conversionoptionsnine)
             VideoProcess108.CreateNoWindow = True
             VideoProcess108.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess108)
+            Process.Start(VideoProcess108).Dispose()
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) Medium Quality" Then
 
@@ -702,6 +730,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder10 & InputFileName10 & " MP4.mp4")
                 MsgBox("The file " & InputFileName10 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName10.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder10 & newfilename29)
+                MsgBox("The file " & newfilename29 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -723,7 +754,7 @@ Partial Public Class Form1
             Dim VideoProcess109 As New ProcessStartInfo(conversionten, conversionoptionsten)
             VideoProcess109.CreateNoWindow = True
             VideoProcess109.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess109)
+            Process.Start(VideoProcess109).Dispose()
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) High Quality" Then
 
@@ -742,6 +773,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder11 & InputFileName11 & " MP4.mp4")
                 MsgBox("The file " & InputFileName11 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName11.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder11 & newfilename32)
+                MsgBox("The file " & newfilename32 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -763,7 +797,7 @@ Partial Public Class Form1
             Dim VideoProcess110 As New ProcessStartInfo(conversioneleven, conversionoptionseleven)
             VideoProcess110.CreateNoWindow = True
             VideoProcess110.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess110)
+            Process.Start(VideoProcess110).Dispose()
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) Highest Quality" Then
 
@@ -782,6 +816,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder12 & InputFileName12 & " MP4.mp4")
                 MsgBox("The file " & InputFileName12 & " MP4.mp4 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName12.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder12 & newfilename35)
+                MsgBox("The file " & newfilename35 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -803,7 +840,7 @@ Partial Public Class Form1
             Dim VideoProcess111 As New ProcessStartInfo(conversiontwelve, conversionoptionstwelve)
             VideoProcess111.CreateNoWindow = True
             VideoProcess111.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess111)
+            Process.Start(VideoProcess111).Dispose()
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) Low Quality" Then
 
@@ -822,6 +859,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder13 & InputFileName13 & " WMV.wmv")
                 MsgBox("The file " & InputFileName13 & " WMV.wmv already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName13.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder13 & newfilename38)
+                MsgBox("The file " & newfilename38 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -845,7 +885,7 @@ Partial Public Class Form1
             Dim VideoProcess112 As New ProcessStartInfo(conversionthirteen, conversionoptionsthirteen)
             VideoProcess112.CreateNoWindow = True
             VideoProcess112.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess112)
+            Process.Start(VideoProcess112).Dispose()
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) Medium Quality" Then
 
@@ -864,6 +904,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder14 & InputFileName14 & " WMV.wmv")
                 MsgBox("The file " & InputFileName14 & " WMV.wmv already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName14.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder14 & newfilename41)
+                MsgBox("The file " & newfilename41 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -885,7 +928,7 @@ Partial Public Class Form1
             Dim VideoProcess113 As New ProcessStartInfo(conversionfourteen, conversionoptionsfourteen)
             VideoProcess113.CreateNoWindow = True
             VideoProcess113.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess113)
+            Process.Start(VideoProcess113).Dispose()
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) High Quality" Then
 
@@ -904,6 +947,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder15 & InputFileName15 & " WMV.wmv")
                 MsgBox("The file " & InputFileName15 & " WMV.wmv already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName15.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder15 & newfilename44)
+                MsgBox("The file " & newfilename44 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -925,7 +971,7 @@ Partial Public Class Form1
             Dim VideoProcess114 As New ProcessStartInfo(conversionfifteen, conversionoptionsfifteen)
             VideoProcess114.CreateNoWindow = True
             VideoProcess114.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess114)
+            Process.Start(VideoProcess114).Dispose()
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) Highest Quality" Then
 
@@ -944,6 +990,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder16 & InputFileName16 & " WMV.wmv")
                 MsgBox("The file " & InputFileName16 & " WMV.wmv already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName16.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder16 & newfilename47)
+                MsgBox("The file " & newfilename47 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -965,7 +1014,7 @@ Partial Public Class Form1
             Dim VideoProcess115 As New ProcessStartInfo(conversionsixteen, conversionoptionssixteen)
             VideoProcess115.CreateNoWindow = True
             VideoProcess115.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess115)
+            Process.Start(VideoProcess115).Dispose()
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) Low Quality" Then
 
@@ -984,6 +1033,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder17 & InputFileName17 & " 3GP.3gp")
                 MsgBox("The file " & InputFileName17 & " 3GP.3gp already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName17.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder17 & newfilename50)
+                MsgBox("The file " & newfilename50 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1007,7 +1059,7 @@ Partial Public Class Form1
             Dim VideoProcess116 As New ProcessStartInfo(conversionseventeen, conversionoptionsseventeen)
             VideoProcess116.CreateNoWindow = True
             VideoProcess116.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess116)
+            Process.Start(VideoProcess116).Dispose()
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) Medium Quality" Then
 
@@ -1026,6 +1078,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder18 & InputFileName18 & " 3GP.3gp")
                 MsgBox("The file " & InputFileName18 & " 3GP.3gp already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName18.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder18 & newfilename53)
+                MsgBox("The file " & newfilename53 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1047,7 +1102,7 @@ Partial Public Class Form1
             Dim VideoProcess117 As New ProcessStartInfo(conversioneighteen, conversionoptionseighteen)
             VideoProcess117.CreateNoWindow = True
             VideoProcess117.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess117)
+            Process.Start(VideoProcess117).Dispose()
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) High Quality" Then
 
@@ -1066,6 +1121,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder19 & InputFileName19 & " 3GP.3gp")
                 MsgBox("The file " & InputFileName19 & " 3GP.3gp already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName19.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder19 & newfilename56)
+                MsgBox("The file " & newfilename56 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1087,7 +1145,7 @@ Partial Public Class Form1
             Dim VideoProcess118 As New ProcessStartInfo(conversionnineteen, conversionoptionsnineteen)
             VideoProcess118.CreateNoWindow = True
             VideoProcess118.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess118)
+            Process.Start(VideoProcess118).Dispose()
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) Highest Quality" Then
 
@@ -1106,6 +1164,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder20 & InputFileName20 & " 3GP.3gp")
                 MsgBox("The file " & InputFileName20 & " 3GP.3gp already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName20.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder20 & newfilename59)
+                MsgBox("The file " & newfilename59 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1127,7 +1188,7 @@ Partial Public Class Form1
             Dim VideoProcess119 As New ProcessStartInfo(conversiontwenty, conversionoptionstwenty)
             VideoProcess119.CreateNoWindow = True
             VideoProcess119.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess119)
+            Process.Start(VideoProcess119).Dispose()
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) Low Quality" Then
 
@@ -1146,6 +1207,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder21 & InputFileName21 & " AVI.avi")
                 MsgBox("The file " & InputFileName21 & " AVI.avi already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName21.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder21 & newfilename62)
+                MsgBox("The file " & newfilename62 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1169,7 +1233,7 @@ Partial Public Class Form1
             Dim VideoProcess120 As New ProcessStartInfo(conversiontwentyone, conversionoptionstwentyone)
             VideoProcess120.CreateNoWindow = True
             VideoProcess120.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess120)
+            Process.Start(VideoProcess120).Dispose()
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) Medium Quality" Then
 
@@ -1188,6 +1252,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder22 & InputFileName22 & " AVI.avi")
                 MsgBox("The file " & InputFileName22 & " AVI.avi already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName22.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder22 & newfilename65)
+                MsgBox("The file " & newfilename65 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1209,7 +1276,7 @@ Partial Public Class Form1
             Dim VideoProcess121 As New ProcessStartInfo(conversiontwentytwo, conversionoptionstwentytwo)
             VideoProcess121.CreateNoWindow = True
             VideoProcess121.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess121)
+            Process.Start(VideoProcess121).Dispose()
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) High Quality" Then
 
@@ -1228,6 +1295,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder23 & InputFileName23 & " AVI.avi")
                 MsgBox("The file " & InputFileName23 & " AVI.avi already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName23.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder23 & newfilename68)
+                MsgBox("The file " & newfilename68 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1249,7 +1319,7 @@ Partial Public Class Form1
             Dim VideoProcess122 As New ProcessStartInfo(conversiontwentythree, conversionoptionstwentythree)
             VideoProcess122.CreateNoWindow = True
             VideoProcess122.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess122)
+            Process.Start(VideoProcess122).Dispose()
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) Highest Quality" Then
 
@@ -1268,6 +1338,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder24 & InputFileName24 & " AVI.avi")
                 MsgBox("The file " & InputFileName24 & " AVI.avi already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName24.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder24 & newfilename71)
+                MsgBox("The file " & newfilename71 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1289,7 +1362,7 @@ Partial Public Class Form1
             Dim VideoProcess123 As New ProcessStartInfo(conversiontwentyfour, conversionoptionstwentyfour)
             VideoProcess123.CreateNoWindow = True
             VideoProcess123.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess123)
+            Process.Start(VideoProcess123).Dispose()
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) Low Quality" Then
 
@@ -1308,6 +1381,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder25 & InputFileName25 & " MP3.mp3")
                 MsgBox("The file " & InputFileName25 & " MP3.mp3 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName25.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder25 & newfilename74)
+                MsgBox("The file " & newfilename74 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1331,7 +1407,7 @@ Partial Public Class Form1
             Dim VideoProcess124 As New ProcessStartInfo(conversiontwentyfive, conversionoptionstwentyfive)
             VideoProcess124.CreateNoWindow = True
             VideoProcess124.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess124)
+            Process.Start(VideoProcess124).Dispose()
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) Medium Quality" Then
 
@@ -1350,6 +1426,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder26 & InputFileName26 & " MP3.mp3")
                 MsgBox("The file " & InputFileName26 & " MP3.mp3 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName26.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder26 & newfilename77)
+                MsgBox("The file " & newfilename77 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1371,7 +1450,7 @@ Partial Public Class Form1
             Dim VideoProcess125 As New ProcessStartInfo(conversiontwentysix, conversionoptionstwentysix)
             VideoProcess125.CreateNoWindow = True
             VideoProcess125.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess125)
+            Process.Start(VideoProcess125).Dispose()
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) High Quality" Then
 
@@ -1390,6 +1469,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder27 & InputFileName27 & " MP3.mp3")
                 MsgBox("The file " & InputFileName27 & " MP3.mp3 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName27.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder27 & newfilename80)
+                MsgBox("The file " & newfilename80 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1411,7 +1493,7 @@ Partial Public Class Form1
             Dim VideoProcess126 As New ProcessStartInfo(conversiontwentyseven, conversionoptionstwentyseven)
             VideoProcess126.CreateNoWindow = True
             VideoProcess126.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess126)
+            Process.Start(VideoProcess126).Dispose()
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) Highest Quality" Then
 
@@ -1430,6 +1512,9 @@ Partial Public Class Form1
 
             Do While My.Computer.FileSystem.FileExists(folder28 & InputFileName28 & " MP3.mp3")
                 MsgBox("The file " & InputFileName28 & " MP3.mp3 already exists in this directory. Please move or delete the file and select OK to continue.")
+            Loop
+            Do While InputFileName28.Contains(" ") AndAlso My.Computer.FileSystem.FileExists(folder28 & newfilename83)
+                MsgBox("The file " & newfilename83 & " already exists in this directory. Please move or delete the file and select OK to continue.")
             Loop
             Timer1.Start()
             ProgressBar1.Visible = True
@@ -1451,7 +1536,7 @@ Partial Public Class Form1
             Dim VideoProcess127 As New ProcessStartInfo(conversiontwentyeight, conversionoptionstwentyeight)
             VideoProcess127.CreateNoWindow = True
             VideoProcess127.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(VideoProcess127)
+            Process.Start(VideoProcess127).Dispose()
 
         End If
     End Sub

@@ -81,18 +81,18 @@ Partial Public Class Form1
                 ' example, "C:\Videos\MyClip.avi" is renamed back to "My Clip.avi". For a name
                 ' without spaces, newfilename equals filename, so the source is left where it is.
                 If filename.Contains(" ") Then
-                    ' RenameFile takes a bare new name, not a path, so both files stay in
+                    ' RenameFile takes a bare new name, not a path, so the source stays in
                     ' folderstring; a name with a folder in it makes RenameFile throw
                     ' ArgumentException. The source is renamed first. If that rename throws
                     ' (nothing under the spaceless name, or the spaced name already taken), the
                     ' converted file keeps its temporary name.
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
                     ' In the example, "C:\Videos\MyClipConverting.mov" becomes "C:\Videos\My Clip
-                    ' MOV.mov". RenameFile throws IOException if that name already exists. Nothing
-                    ' in this branch removes an earlier output first.
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    ' MOV.mov". MoveFile is given the full target path, and True lets it replace an
+                    ' earlier output of that name, as the PSP branches do with DeleteFile.
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 End If
 
                 ' This box appears whether or not the empty-output warning appeared above, and
@@ -129,9 +129,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -165,9 +165,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -201,9 +201,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mov", filename & " MOV.mov")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mov", folderstring & filename & " MOV.mov", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -243,9 +243,9 @@ Partial Public Class Form1
                     ' Unlike the PSP branches, no earlier "<name> MP4.mp4" is deleted first. A
                     ' leftover from any earlier MP4 conversion of the same source therefore makes
                     ' this rename throw.
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -280,9 +280,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -316,9 +316,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -352,9 +352,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp4", filename & " MP4.mp4")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -390,8 +390,8 @@ Partial Public Class Form1
 
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
-                    ' Only the PSP branches clear an earlier "<name> MP4.mp4" before renaming, so
-                    ' a repeated PSP conversion does not hit RenameFile's IOException for an
+                    ' The PSP branches clear an earlier "<name> MP4.mp4" before renaming, so a
+                    ' repeated PSP conversion does not hit RenameFile's IOException for an
                     ' existing target. The iPhone branches produce the same final name, so this
                     ' also removes an iPhone output made from the same source. DeleteFile with no
                     ' options deletes permanently rather than to the Recycle Bin.
@@ -576,9 +576,9 @@ Partial Public Class Form1
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
                     ' No earlier "<name> WMV.wmv" is removed first, so a leftover from a previous
                     ' WMV conversion makes this rename throw.
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -612,9 +612,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -648,9 +648,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -684,9 +684,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.wmv", filename & " WMV.wmv")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -724,9 +724,9 @@ Partial Public Class Form1
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
                     ' No earlier "<name> 3GP.3gp" is removed first, so a leftover from a previous
                     ' 3GP conversion makes this rename throw.
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -760,9 +760,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -796,9 +796,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -832,9 +832,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.3gp", filename & " 3GP.3gp")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -874,9 +874,9 @@ Partial Public Class Form1
                     ' The source is renamed back to "My Clip.avi" just above, before this rename.
                     ' The suffix keeps the output from colliding with the source name. A leftover
                     ' "My Clip AVI.avi" still makes this rename throw.
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -910,9 +910,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -946,9 +946,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -982,9 +982,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.avi", filename & " AVI.avi")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -1024,9 +1024,9 @@ Partial Public Class Form1
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
                     ' No earlier "<name> MP3.mp3" is removed first, so a leftover from a previous
                     ' MP3 conversion makes this rename throw.
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -1060,9 +1060,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -1096,9 +1096,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")
@@ -1132,9 +1132,9 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 Else
-                    My.Computer.FileSystem.RenameFile(folderstring & newfilename & "Converting.mp3", filename & " MP3.mp3")
+                    My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 End If
 
                 MsgBox("Conversion Complete", , "Conversion Status")

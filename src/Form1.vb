@@ -327,11 +327,10 @@ Partial Public Class Form1
     ''' </summary>
     Dim ApplicationDirectory As String = Application.ExecutablePath
     ''' <summary>
-    ''' Replace is case-sensitive and removes every match, so the name must match exactly or the
-    ''' path is kept whole. For example, C:\Tools\MediaConverterPro.EXE becomes C:\Tools\ with its
-    ''' trailing backslash.
+    ''' The executable's folder with its trailing separator, whatever the executable is named. For
+    ''' example, C:\Tools\MediaConverterPro.exe gives C:\Tools\.
     ''' </summary>
-    Dim AppDirect As String = ApplicationDirectory.Replace("MediaConverterPro.EXE", "")
+    Dim AppDirect As String = IO.Path.GetDirectoryName(ApplicationDirectory) & IO.Path.DirectorySeparatorChar
 
     Dim v2name As String
 

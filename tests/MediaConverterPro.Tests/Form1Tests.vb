@@ -102,6 +102,43 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub ConvertWaitsUntilTheSpaceFreeNameIsMoved()
+        Dim clip As String = Program.MakeClip("My Clip.avi")
+        Dim other As String = Path.Combine(Path.GetDirectoryName(clip), "MyClip.avi")
+        File.WriteAllText(other, "another video")
+        Using form As Form1 = Program.Start()
+            form.TextBox1.Text = clip
+            form.ComboBox1.SelectedItem = "XVid MPEG-4 Codec (AVI) Low Quality"
+            Dim boxes As List(Of String) = Program.Answer(AddressOf form.ButtonX2.PerformClick, "Conversion Complete",
+                Sub(text)
+                    If text.StartsWith("The file MyClip.avi") Then File.Move(other, other & ".moved")
+                End Sub)
+            Assert.Equal({Program.Notice, "The file MyClip.avi already exists in this directory. Please move or delete the file and select OK to continue.", "Conversion Complete"}, boxes)
+            Assert.Equal("another video", File.ReadAllText(other & ".moved"))
+            Assert.True(File.Exists(clip))
+            Assert.Contains("320,240", Program.Probe(Path.Combine(Path.GetDirectoryName(clip), "My Clip AVI.avi")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConvertReplacesAnOutputPutBackWhileEncoding()
+        Dim clip As String = Program.MakeClip("Clip.avi")
+        Dim output As String = Path.Combine(Path.GetDirectoryName(clip), "Clip MP3.mp3")
+        Using form As Form1 = Program.Start()
+            form.TextBox1.Text = clip
+            form.ComboBox1.SelectedItem = "MPEG Audio Layer 3 (MP3) Low Quality"
+            Dim boxes As List(Of String) = Program.Answer(
+                Sub()
+                    form.ButtonX2.PerformClick()
+                    File.WriteAllText(output, "earlier")
+                End Sub, "Conversion Complete")
+            Assert.Equal({Program.Notice, "Conversion Complete"}, boxes)
+            Assert.Equal({clip, output}, Directory.GetFiles(Path.GetDirectoryName(clip)).OrderBy(Function(f) f.Length))
+            Assert.Contains("22050", Program.Probe(output))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ConvertWarnsWhenTheOutputIsEmpty()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
