@@ -240,9 +240,8 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    ' Unlike the PSP branches, no earlier "<name> MP4.mp4" is deleted first. A
-                    ' leftover from any earlier MP4 conversion of the same source therefore makes
-                    ' this rename throw.
+                    ' Unlike the PSP branches, no earlier "<name> MP4.mp4" is deleted first. The True
+                    ' passed to MoveFile replaces a leftover from any earlier MP4 conversion instead.
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
                 Else
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp4", folderstring & filename & " MP4.mp4", True)
@@ -574,8 +573,8 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    ' No earlier "<name> WMV.wmv" is removed first, so a leftover from a previous
-                    ' WMV conversion makes this rename throw.
+                    ' No earlier "<name> WMV.wmv" is removed first; the True passed to MoveFile
+                    ' replaces a leftover from a previous WMV conversion.
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
                 Else
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.wmv", folderstring & filename & " WMV.wmv", True)
@@ -722,8 +721,8 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    ' No earlier "<name> 3GP.3gp" is removed first, so a leftover from a previous
-                    ' 3GP conversion makes this rename throw.
+                    ' No earlier "<name> 3GP.3gp" is removed first; the True passed to MoveFile
+                    ' replaces a leftover from a previous 3GP conversion.
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
                 Else
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.3gp", folderstring & filename & " 3GP.3gp", True)
@@ -873,7 +872,7 @@ Partial Public Class Form1
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
                     ' The source is renamed back to "My Clip.avi" just above, before this rename.
                     ' The suffix keeps the output from colliding with the source name. A leftover
-                    ' "My Clip AVI.avi" still makes this rename throw.
+                    ' "My Clip AVI.avi" is replaced, as MoveFile is passed True.
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
                 Else
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.avi", folderstring & filename & " AVI.avi", True)
@@ -1022,8 +1021,8 @@ Partial Public Class Form1
             If conversioncomplete = 1 Then
                 If filename.Contains(" ") Then
                     My.Computer.FileSystem.RenameFile(folderstring & newfilename & formatstring, filename & formatstring)
-                    ' No earlier "<name> MP3.mp3" is removed first, so a leftover from a previous
-                    ' MP3 conversion makes this rename throw.
+                    ' No earlier "<name> MP3.mp3" is removed first; the True passed to MoveFile
+                    ' replaces a leftover from a previous MP3 conversion.
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
                 Else
                     My.Computer.FileSystem.MoveFile(folderstring & newfilename & "Converting.mp3", folderstring & filename & " MP3.mp3", True)
