@@ -19,9 +19,9 @@ Public Class Form1Tests
             Next
             Assert.False(form.ProgressBar1.Visible)
             Assert.False(form.LabelX3.Visible)
-            Dim compared As List(Of String) = Labels("Form1.3.vb")
+            Dim compared As List(Of String) = Labels("Form1.Convert.vb")
             Assert.Equal(28, compared.Count)
-            Assert.Equal(compared, Labels("Form1.4.vb"))
+            Assert.Equal(compared, Labels("Form1.Completion.vb"))
             Assert.Equal(compared, form.ComboBox1.Items.Cast(Of String))
         End Using
     End Sub
