@@ -272,9 +272,9 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) Low Quality" Then
 
-            ' v2name keeps the base name with its spaces, exactly as the file was chosen. Every
+            ' VideoName keeps the base name with its spaces, exactly as the file was chosen. Every
             ' branch sets it the same way.
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             ' InputFileName1 and InputFileName15 hold the same base name. For "My Clip.avi",
             ' newfilename1 and newfilename3 are both "MyClip", and newfilename2 is "MyClip.avi",
@@ -362,7 +362,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName2 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename4 = InputFileName2.Replace(" ", "")
@@ -406,7 +406,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName3 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename7 = InputFileName3.Replace(" ", "")
@@ -450,7 +450,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPod Video (Apple QuickTime MOV) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName4 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename10 = InputFileName4.Replace(" ", "")
@@ -494,7 +494,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) Low Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName5 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename13 = InputFileName5.Replace(" ", "")
@@ -541,7 +541,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName6 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename16 = InputFileName6.Replace(" ", "")
@@ -584,7 +584,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName7 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename19 = InputFileName7.Replace(" ", "")
@@ -627,7 +627,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "iPhone Video (MPEG-4 MP4) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName8 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename22 = InputFileName8.Replace(" ", "")
@@ -671,7 +671,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) Low Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName9 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename25 = InputFileName9.Replace(" ", "")
@@ -715,7 +715,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName10 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename28 = InputFileName10.Replace(" ", "")
@@ -758,7 +758,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName11 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename31 = InputFileName11.Replace(" ", "")
@@ -801,7 +801,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "PSP Video (H.264 MP4) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName12 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename34 = InputFileName12.Replace(" ", "")
@@ -844,7 +844,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) Low Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName13 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename37 = InputFileName13.Replace(" ", "")
@@ -889,7 +889,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName14 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename40 = InputFileName14.Replace(" ", "")
@@ -932,7 +932,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName15 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename43 = InputFileName15.Replace(" ", "")
@@ -975,7 +975,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Windows Media Video (V.7 WMV) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName16 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename46 = InputFileName16.Replace(" ", "")
@@ -1018,7 +1018,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) Low Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName17 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename49 = InputFileName17.Replace(" ", "")
@@ -1063,7 +1063,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName18 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename52 = InputFileName18.Replace(" ", "")
@@ -1106,7 +1106,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName19 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename55 = InputFileName19.Replace(" ", "")
@@ -1149,7 +1149,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "Cell Phone (H.263 3GP) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName20 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename58 = InputFileName20.Replace(" ", "")
@@ -1192,7 +1192,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) Low Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName21 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename61 = InputFileName21.Replace(" ", "")
@@ -1237,7 +1237,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName22 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename64 = InputFileName22.Replace(" ", "")
@@ -1280,7 +1280,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName23 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename67 = InputFileName23.Replace(" ", "")
@@ -1323,7 +1323,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "XVid MPEG-4 Codec (AVI) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName24 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename70 = InputFileName24.Replace(" ", "")
@@ -1366,7 +1366,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) Low Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName25 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename73 = InputFileName25.Replace(" ", "")
@@ -1411,7 +1411,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) Medium Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName26 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename76 = InputFileName26.Replace(" ", "")
@@ -1454,7 +1454,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) High Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName27 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename79 = InputFileName27.Replace(" ", "")
@@ -1497,7 +1497,7 @@ Partial Public Class Form1
 
         ElseIf ComboBox1.Text = "MPEG Audio Layer 3 (MP3) Highest Quality" Then
 
-            v2name = (Path.GetFileNameWithoutExtension(TextBox1.Text))
+            VideoName = Path.GetFileNameWithoutExtension(TextBox1.Text)
 
             InputFileName28 = Path.GetFileNameWithoutExtension(TextBox1.Text)
             newfilename82 = InputFileName28.Replace(" ", "")

@@ -325,13 +325,13 @@ Partial Public Class Form1
     ''' This is the full path of the running executable, file name included. Field initializers run
     ''' before InitializeComponent.
     ''' </summary>
-    Dim ApplicationDirectory As String = Application.ExecutablePath
+    Dim ApplicationPath As String = Application.ExecutablePath
     ''' <summary>
     ''' The executable's folder with its trailing separator, whatever the executable is named. For
     ''' example, C:\Tools\MediaConverterPro.exe gives C:\Tools\.
     ''' </summary>
-    Dim AppDirect As String = IO.Path.GetDirectoryName(ApplicationDirectory) & IO.Path.DirectorySeparatorChar
+    Dim AppDirect As String = IO.Path.GetDirectoryName(ApplicationPath) & IO.Path.DirectorySeparatorChar
 
-    Dim v2name As String
+    Dim VideoName As String
 
 End Class
